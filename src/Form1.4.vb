@@ -36,7 +36,7 @@ Partial Public Class Form1
     Private Sub fsReadNoGrid(ByVal fp As String)
         Try
 
-            ' On Windows CE the path adds its own leading slash. The desktop branch appends "png\"
+            ' On Windows CE the path adds its own leading slash. The desktop branch appends "png"
             ' straight to AppDir(), so there AppDir() must end with a separator.
             If platform = "Windows CE" Then
 
@@ -56,14 +56,14 @@ Partial Public Class Form1
 
             ElseIf platform <> "Windows CE" Then
 
-                Dim MyIconThumbH As New Bitmap(AppDir() & "png\" & fp & "\board.png")
+                Dim MyIconThumbH As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 240
                 Me.PictureBox17.Width = 240
                 Me.PictureBox17.Left = 0
                 Me.PictureBox17.Top = 49
 
-                Dim MyIconThumbW As New Bitmap(AppDir() & "png\" & fp & "\board.png")
+                Dim MyIconThumbW As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 240
                 Me.PictureBox18.Width = 240
@@ -78,7 +78,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' MenuItem5 and cmuSound show one setting and are always set together.
     ''' </summary>
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click, cmuSound.Click
         If sound = True Then
             sound = False
             MenuItem5.Checked = False
@@ -93,7 +93,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The menu item, the context item and all four labels follow the one ShowInfo flag.
     ''' </summary>
-    Private Sub mnuShowInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShowInfo.Click
+    Private Sub mnuShowInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShowInfo.Click, cmuShowInfo.Click
         If ShowInfo = True Then
             ShowInfo = False
             mnuShowInfo.Checked = False
@@ -130,7 +130,7 @@ Partial Public Class Form1
     ''' Switches the sixteen tiles between a gapped grid and a flush layout. The board image is
     ''' swapped to match, and ViewState records the layout as "2" or "1".
     ''' </summary>
-    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
+    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click, cmuShowGrid.Click
         ' Drops a click that arrives while a relayout is still running.
         If clicked = True Then
             Exit Sub
@@ -259,14 +259,14 @@ Partial Public Class Form1
 
             ElseIf platform <> "Windows CE" Then
 
-                Dim MyIconThumbH As New Bitmap(AppDir() & "png\" & fp & "\board.png")
+                Dim MyIconThumbH As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 200
                 Me.PictureBox17.Width = 200
                 Me.PictureBox17.Left = 19
                 Me.PictureBox17.Top = 49
 
-                Dim MyIconThumbW As New Bitmap(AppDir() & "png\" & fp & "\board.png")
+                Dim MyIconThumbW As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 200
                 Me.PictureBox18.Width = 200
@@ -304,14 +304,14 @@ Partial Public Class Form1
 
             ElseIf platform <> "Windows CE" Then
 
-                Dim MyIconThumbH As New Bitmap(AppDir() & "png\" & fp & "\boardHb.png")
+                Dim MyIconThumbH As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "boardHb.png")
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 218
                 Me.PictureBox17.Width = 218
                 Me.PictureBox17.Left = 10
                 Me.PictureBox17.Top = 40
 
-                Dim MyIconThumbW As New Bitmap(AppDir() & "png\" & fp & "\boardHw.png")
+                Dim MyIconThumbW As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "boardHw.png")
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 218
                 Me.PictureBox18.Width = 218
@@ -327,7 +327,7 @@ Partial Public Class Form1
     ''' Labels turn white on black. When neither MenuItem2 nor MenuItem3 is disabled, board
     ''' visibility is left as it was.
     ''' </summary>
-    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click, cmuColorBlack.Click
         fBackColor = "black"
         ' MenuItem2 is tested first, so with both items disabled the two boards are hidden.
         If MenuItem2.Enabled = False Then
@@ -357,7 +357,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Mirror of MenuItem8_Click with the colours reversed, showing PictureBox18 instead.
     ''' </summary>
-    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click, cmuColorWhite.Click
         fBackColor = "white"
         If MenuItem2.Enabled = False Then
             PictureBox17.Visible = False

@@ -363,13 +363,13 @@ End Sub
 #Region " MenuStructure and MenuArray "
 
 ''' <summary>
-''' This returns the folder of the running module with its trailing backslash, so a file name can be
+''' This returns the folder of the running module with its trailing separator, so a file name can be
 ''' appended directly. For example, "\Program Files\App\app.exe" gives "\Program Files\App\".
 ''' </summary>
 Private Function AppDir() As String
     Dim strAppExe As String = System.Reflection. _
         Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName
-    Dim strAppDir As String = strAppExe.Substring(0, strAppExe.LastIndexOf("\") + 1)
+    Dim strAppDir As String = strAppExe.Substring(0, strAppExe.LastIndexOf(System.IO.Path.DirectorySeparatorChar) + 1)
     AppDir = strAppDir
 End Function
 
