@@ -96,7 +96,7 @@ Partial Public Class Form1
             InitGxy()
         Else
             mnuFullScreen.Checked = False
-            FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+            FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
             WindowState = FormWindowState.Normal
             ClientSize = New Size(240, 294)
             showgrid = Not showgrid

@@ -298,10 +298,8 @@ Partial Public Class Form1
         Next
         Me.Controls.Add(Me.PictureBox17)
         Me.Controls.Add(Me.PictureBox18)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.MainMenu1
-        Me.MaximizeBox = False
         Me.KeyPreview = True
         Me.Text = "SamLoyd"
     End Sub
