@@ -46,12 +46,14 @@ Partial Public Class Form1
 
         e2 = Encoding.Default
         sPath = AppDir() & "settings.ini"
-        ' An empty file is created so the open below finds a file on the first run.
+        ' On the first run the file is written with the default settings and the first picture set
+        ' found, so every read below finds its value.
         If Not System.IO.File.Exists(sPath) Then
-
-            Dim fs As System.IO.FileStream = System.IO.File.Create(sPath)
-
-            fs.Close()
+            Dim theme As String = System.IO.Directory.GetDirectories(AppDir() & "png")(0)
+            Dim first As String = System.IO.Path.GetFileName(theme) & "/" & System.IO.Path.GetFileName(System.IO.Directory.GetDirectories(theme)(0))
+            System.IO.File.WriteAllLines(sPath, New String() {"[image]", first, "[menu]", "1", "[theme]", first, "-", "-", "-", "-", "-", "-", "-", "-", "-", _
+                "[grid]", "0", "[info]", "1", "[sound]", "on", "[keys]", "0", "[colour]", "black", "[cycle]", "100", "[tips]", "0", "[turn]", "1", _
+                "[Player1]", "Player 1", "[Player2]", "", "[Player3]", "", "[Player4]", ""}, e2)
         End If
 
         Dim sr As New System.IO.StreamReader(New System.IO.FileStream(sPath, System.IO.FileMode.Open), e2)
@@ -285,8 +287,8 @@ Partial Public Class Form1
 #End Region
 #Region " Edit menu "
     ''' <summary>
-    ''' Only box 1 loses the selected text; for "abcde" with "bc" selected, ln1 is "a", ln2 is 5 -
-    ''' (1 + 2) = 2, and the box becomes "ade".
+    ''' The selected text leaves the box; for "abcde" with "bc" selected in box 1, ln1 is "a", ln2 is
+    ''' 5 - (1 + 2) = 2, and the box becomes "ade".
     ''' </summary>
     Private Sub mnuCut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCut.Click
         ' mstr is a buffer inside the form, not the system clipboard.
@@ -306,10 +308,13 @@ Partial Public Class Form1
 
         ElseIf mem = "2" Then
             mstr = txtPN2.SelectedText
+            txtPN2.SelectedText = ""
         ElseIf mem = "3" Then
             mstr = txtPN3.SelectedText
+            txtPN3.SelectedText = ""
         ElseIf mem = "4" Then
             mstr = txtPN4.SelectedText
+            txtPN4.SelectedText = ""
         End If
     End Sub
     Private Sub mnuCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCopy.Click

@@ -79,6 +79,15 @@ Public Class FormTests
         Assert.Equal(Color.FromArgb(0, 0, 232).ToArgb(), CType(f.PictureBox16.Image, Bitmap).GetPixel(25, 25).ToArgb())
         Assert.Equal(200, f.PictureBox17.Width)
         f.Dispose()
+        ' With no settings.ini, the defaults and the first picture set found are written and read.
+        File.Delete(Dir & "settings.ini")
+        f = Start(shipped:=False)
+        Assert.True(f.MenuItem41.Checked)
+        Assert.Equal(f.MenuItem41.Text, f.lblName.Text)
+        Assert.NotNull(f.PictureBox1.Image)
+        Assert.Equal(100, f.ProgressBar1.Maximum)
+        Assert.Equal("Player 1", f.lblHelp.Text)
+        f.Dispose()
     End Sub
 
     <Fact>
@@ -354,6 +363,10 @@ Public Class FormTests
         Assert.Equal("S", f.lblHelp.Text)
         f.MenuItem38.PerformClick()
         f.txtPN2.Text = "Bea"
+        Raise(f.txtPN2, "OnGotFocus", EventArgs.Empty)
+        f.txtPN2.Select(0, 1)
+        f.mnuCut.PerformClick()
+        Assert.Equal("ea", f.txtPN2.Text)
         f.btnCancel_p2.PerformClick()
         Assert.Equal("", f.PN(2))
         f.Dispose()
