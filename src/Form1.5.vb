@@ -25,6 +25,9 @@ Public MenuArray() As MenuStructure
 
 Public Function ShowPanel4()
     ShowPanel = True
+    ' The panel of the last opening goes with its controls, and nothing is picked yet.
+    If Not Panel4 Is Nothing Then Panel4.Dispose()
+    tfp = ""
     Panel4 = New System.Windows.Forms.Panel
     Me.btnCancel_p4 = New System.Windows.Forms.Button
     Me.btnOK_p4 = New System.Windows.Forms.Button
@@ -137,6 +140,7 @@ End Sub
 Private Sub ReadFile_P4(ByVal tfp As String)
     ' Each image folder must contain board.png, which is used as the preview.
     Dim p As New Bitmap(AppDir() + "/png/" + tfp + "/board.png")
+    If Not PictureBox_P4.Image Is Nothing Then PictureBox_P4.Image.Dispose()
     PictureBox_P4.Image = p
 End Sub
 
@@ -190,6 +194,7 @@ Private Sub btnOK_p4_Click(ByVal sender As System.Object, ByVal e As System.Even
                     MenuArray(j + 40).Item.Enabled = True
                     MenuArray(j + 40).Item.Text = fp
                     MenuArray(j + 40).Item.Checked = True
+                    imgchk = j + 40
                     Exit For
                 End If
             Next
@@ -306,7 +311,7 @@ Private Sub ReadFile()
             sP(i) = .ReadLine
             sB(i) = .ReadLine
             sC(i) = .ReadLine
-            If sP(i) = "" Then nP = (sP(i) - 1)
+            If sP(i) = "" Then nP = (i - 1)
         Next i
         .Close()
     End With

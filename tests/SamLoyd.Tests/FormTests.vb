@@ -241,6 +241,13 @@ Public Class FormTests
         Assert.Equal("Bea", f.lblHelp.Text)
         Assert.Equal(2, CInt(f.turn))
         f.Dispose()
+        ' A player with no name solves too: the row goes in with an empty name.
+        f = Game(15)
+        f.PN(1) = ""
+        Raise(f.PictureBox15, "OnClick", EventArgs.Empty)
+        Assert.Equal("", File.ReadAllLines(Dir & "score.txt")(0))
+        Assert.True(f.Panel3.Visible)
+        f.Dispose()
     End Sub
 
     <Fact>
@@ -279,6 +286,19 @@ Public Class FormTests
         f.MenuItem41.PerformClick()
         Assert.Equal("colours/blue", f.lblName.Text)
         Assert.True(f.MenuItem41.Checked And Not f.MenuItem42.Checked)
+        ' OK with nothing picked keeps the set, not the one picked before Cancel.
+        f.MenuItem36.PerformClick()
+        f.btnOK_p4.PerformClick()
+        Assert.Equal("colours/blue", f.fp)
+        ' Once all ten recent slots are full, the next set goes into slot 1, checked and kept.
+        For k = 1 To 8
+            f.MenuItem36.PerformClick()
+            f.ListBox1.SelectedItem = "greys"
+            f.ListBox2.SelectedItem = "grey"
+            f.btnOK_p4.PerformClick()
+        Next
+        Assert.True(f.MenuItem41.Checked And f.MenuItem41.Text = "greys/grey")
+        Assert.Equal(41, CInt(f.imgchk))
         f.Dispose()
     End Sub
 
