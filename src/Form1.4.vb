@@ -41,6 +41,7 @@ Partial Public Class Form1
             If platform = "Windows CE" Then
 
                 Dim MyIconThumbH As New Bitmap(AppDir() & "/png/" & fp & "/board.png")
+                If Not Me.PictureBox17.Image Is Nothing Then Me.PictureBox17.Image.Dispose()
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 240
                 Me.PictureBox17.Width = 240
@@ -48,6 +49,7 @@ Partial Public Class Form1
                 Me.PictureBox17.Top = 49
 
                 Dim MyIconThumbW As New Bitmap(AppDir() & "/png/" & fp & "/board.png")
+                If Not Me.PictureBox18.Image Is Nothing Then Me.PictureBox18.Image.Dispose()
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 240
                 Me.PictureBox18.Width = 240
@@ -57,6 +59,7 @@ Partial Public Class Form1
             ElseIf platform <> "Windows CE" Then
 
                 Dim MyIconThumbH As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
+                If Not Me.PictureBox17.Image Is Nothing Then Me.PictureBox17.Image.Dispose()
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 240
                 Me.PictureBox17.Width = 240
@@ -64,6 +67,7 @@ Partial Public Class Form1
                 Me.PictureBox17.Top = 49
 
                 Dim MyIconThumbW As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
+                If Not Me.PictureBox18.Image Is Nothing Then Me.PictureBox18.Image.Dispose()
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 240
                 Me.PictureBox18.Width = 240
@@ -244,6 +248,7 @@ Partial Public Class Form1
             If platform = "Windows CE" Then
 
                 Dim MyIconThumbH As New Bitmap(AppDir() & "/png/" & fp & "/board.png")
+                If Not Me.PictureBox17.Image Is Nothing Then Me.PictureBox17.Image.Dispose()
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 200
                 Me.PictureBox17.Width = 200
@@ -251,6 +256,7 @@ Partial Public Class Form1
                 Me.PictureBox17.Top = 49
 
                 Dim MyIconThumbW As New Bitmap(AppDir() & "/png/" & fp & "/board.png")
+                If Not Me.PictureBox18.Image Is Nothing Then Me.PictureBox18.Image.Dispose()
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 200
                 Me.PictureBox18.Width = 200
@@ -260,6 +266,7 @@ Partial Public Class Form1
             ElseIf platform <> "Windows CE" Then
 
                 Dim MyIconThumbH As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
+                If Not Me.PictureBox17.Image Is Nothing Then Me.PictureBox17.Image.Dispose()
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 200
                 Me.PictureBox17.Width = 200
@@ -267,6 +274,7 @@ Partial Public Class Form1
                 Me.PictureBox17.Top = 49
 
                 Dim MyIconThumbW As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "board.png")
+                If Not Me.PictureBox18.Image Is Nothing Then Me.PictureBox18.Image.Dispose()
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 200
                 Me.PictureBox18.Width = 200
@@ -289,6 +297,7 @@ Partial Public Class Form1
         Try
             If platform = "Windows CE" Then
                 Dim MyIconThumbH As New Bitmap(AppDir() & "/png/" & fp & "/boardHb.png")
+                If Not Me.PictureBox17.Image Is Nothing Then Me.PictureBox17.Image.Dispose()
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 218
                 Me.PictureBox17.Width = 218
@@ -296,6 +305,7 @@ Partial Public Class Form1
                 Me.PictureBox17.Top = 40
 
                 Dim MyIconThumbW As New Bitmap(AppDir() & "/png/" & fp & "/boardHw.png")
+                If Not Me.PictureBox18.Image Is Nothing Then Me.PictureBox18.Image.Dispose()
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 218
                 Me.PictureBox18.Width = 218
@@ -305,6 +315,7 @@ Partial Public Class Form1
             ElseIf platform <> "Windows CE" Then
 
                 Dim MyIconThumbH As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "boardHb.png")
+                If Not Me.PictureBox17.Image Is Nothing Then Me.PictureBox17.Image.Dispose()
                 Me.PictureBox17.Image = MyIconThumbH
                 Me.PictureBox17.Height = 218
                 Me.PictureBox17.Width = 218
@@ -312,6 +323,7 @@ Partial Public Class Form1
                 Me.PictureBox17.Top = 40
 
                 Dim MyIconThumbW As New Bitmap(AppDir() & "png" & System.IO.Path.DirectorySeparatorChar & fp & System.IO.Path.DirectorySeparatorChar & "boardHw.png")
+                If Not Me.PictureBox18.Image Is Nothing Then Me.PictureBox18.Image.Dispose()
                 Me.PictureBox18.Image = MyIconThumbW
                 Me.PictureBox18.Height = 218
                 Me.PictureBox18.Width = 218

@@ -57,6 +57,7 @@ Partial Public Class Form1
                 g.DrawString(k, Font, Brushes.Red, 2, 2)
                 g.Dispose()
             End If
+            If Not MyPicArray(k).picRef.Image Is Nothing Then MyPicArray(k).picRef.Image.Dispose()
             MyPicArray(k).picRef.Image = tile
         Next
         If mnuFullScreen.Checked = True Then
