@@ -296,7 +296,6 @@ Private Sub ReadFile()
     Dim sr As System.IO.StreamReader
     Dim fp As String = String.Empty
     bi = Encoding.Default
-    bi = Encoding.Default
     fp = AppDir() + "score.txt"
     If Not File.Exists(fp) Then
         ' File.Create returns an open stream, so it is closed at once. WriteEmptyFile opens with
@@ -322,7 +321,6 @@ Private Sub WriteFile()
     Dim sw As System.IO.StreamWriter
     Dim fp As String = String.Empty
     bi = Encoding.Default
-    bi = Encoding.Default
     fp = AppDir() + "score.txt"
     If Not File.Exists(fp) Then
         File.Create(fp).Close()
@@ -347,7 +345,6 @@ Private Sub WriteEmptyFile()
     Dim bi As System.Text.Encoding
     Dim sw As System.IO.StreamWriter
     Dim fp As String = String.Empty
-    bi = Encoding.Default
     bi = Encoding.Default
     fp = AppDir() + "score.txt"
     sw = New System.IO.StreamWriter _

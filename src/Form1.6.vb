@@ -44,7 +44,6 @@ Partial Public Class Form1
 
         Dim e2 As Encoding = Encoding.Default
 
-        e2 = Encoding.Default
         sPath = AppDir() & "settings.ini"
         ' On the first run the file is written with the default settings and the first picture set
         ' found, so every read below finds its value.
@@ -186,7 +185,6 @@ Partial Public Class Form1
 
         Dim e2 As Encoding = Encoding.Default
 
-        e2 = Encoding.Default
         sPath = AppDir() & "settings.ini"
         ' FileMode.Truncate below throws if the file does not exist, so it is created first.
         If Not System.IO.File.Exists(sPath) Then
@@ -292,14 +290,12 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub mnuCut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCut.Click
         ' mstr is a buffer inside the form, not the system clipboard.
-        Dim mstr2, tmp2, mstr1, tmp1, ln1, ln2
+        Dim mstr2, mstr1, ln1, ln2
         ' mem is set by the GotFocus handlers; with no box focused yet nothing happens.
         If mem = "1" Then
 
             mstr = txtPN1.SelectedText
-            tmp1 = txtPN1.SelectedText
 
-            tmp2 = txtPN1.Text
             ln1 = Mid(txtPN1.Text, 1, txtPN1.SelectionStart)
             ln2 = Len(txtPN1.Text) - (Len(ln1) + Len(txtPN1.SelectedText))
             mstr2 = Microsoft.VisualBasic.Right(txtPN1.Text, ln2)
@@ -370,7 +366,6 @@ End Class
 ''' </summary>
 Public Class RandomProportional : Inherits System.Random
     Protected Overrides Function Sample() As Double
-        Dim piv As Double : piv = Math.Sqrt(MyBase.Sample)
-        Return piv
+        Return Math.Sqrt(MyBase.Sample)
     End Function
 End Class
