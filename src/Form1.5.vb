@@ -292,10 +292,10 @@ End Sub
 ''' missing file is first filled with blank entries.
 ''' </summary>
 Private Sub ReadFile()
-    Dim bi As System.Text.Encoding
+    Dim fileEncoding As System.Text.Encoding
     Dim sr As System.IO.StreamReader
     Dim fp As String = String.Empty
-    bi = Encoding.Default
+    fileEncoding = Encoding.Default
     fp = AppDir() + "score.txt"
     If Not File.Exists(fp) Then
         ' File.Create returns an open stream, so it is closed at once. WriteEmptyFile opens with
@@ -304,7 +304,7 @@ Private Sub ReadFile()
         WriteEmptyFile()
     End If
     sr = New System.IO.StreamReader _
-        (New System.IO.FileStream(fp, IO.FileMode.Open), bi)
+        (New System.IO.FileStream(fp, IO.FileMode.Open), fileEncoding)
     With sr
         For i = 1 To 10
             sP(i) = .ReadLine
@@ -317,17 +317,17 @@ Private Sub ReadFile()
 End Sub
 
 Private Sub WriteFile()
-    Dim bi As System.Text.Encoding
+    Dim fileEncoding As System.Text.Encoding
     Dim sw As System.IO.StreamWriter
     Dim fp As String = String.Empty
-    bi = Encoding.Default
+    fileEncoding = Encoding.Default
     fp = AppDir() + "score.txt"
     If Not File.Exists(fp) Then
         File.Create(fp).Close()
         WriteEmptyFile()
     End If
     sw = New System.IO.StreamWriter _
-        (New System.IO.FileStream(fp, IO.FileMode.Truncate), bi)
+        (New System.IO.FileStream(fp, IO.FileMode.Truncate), fileEncoding)
     With sw
         For i = 1 To 10
             .WriteLine(sP(i))
@@ -342,13 +342,13 @@ End Sub
 ''' Each blank place is "---", "--:--:--" and "999".
 ''' </summary>
 Private Sub WriteEmptyFile()
-    Dim bi As System.Text.Encoding
+    Dim fileEncoding As System.Text.Encoding
     Dim sw As System.IO.StreamWriter
     Dim fp As String = String.Empty
-    bi = Encoding.Default
+    fileEncoding = Encoding.Default
     fp = AppDir() + "score.txt"
     sw = New System.IO.StreamWriter _
-        (New System.IO.FileStream(fp, IO.FileMode.Truncate), bi)
+        (New System.IO.FileStream(fp, IO.FileMode.Truncate), fileEncoding)
     With sw
         For i = 1 To 10
             .WriteLine("---")

@@ -42,7 +42,7 @@ Partial Public Class Form1
     Private Sub ReadSettingsFile(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim sPath As String = String.Empty
 
-        Dim e2 As Encoding = Encoding.Default
+        Dim fileEncoding As Encoding = Encoding.Default
 
         sPath = AppDir() & "settings.ini"
         ' On the first run the file is written with the default settings and the first picture set
@@ -52,11 +52,11 @@ Partial Public Class Form1
             Dim first As String = System.IO.Path.GetFileName(theme) & "/" & System.IO.Path.GetFileName(System.IO.Directory.GetDirectories(theme)(0))
             System.IO.File.WriteAllLines(sPath, New String() {"[image]", first, "[menu]", "1", "[theme]", first, "-", "-", "-", "-", "-", "-", "-", "-", "-", _
                 "[grid]", "0", "[info]", "1", "[sound]", "on", "[keys]", "0", "[colour]", "black", "[cycle]", "100", "[tips]", "0", "[turn]", "1", _
-                "[Player1]", "Player 1", "[Player2]", "", "[Player3]", "", "[Player4]", ""}, e2)
+                "[Player1]", "Player 1", "[Player2]", "", "[Player3]", "", "[Player4]", ""}, fileEncoding)
         End If
 
-        Dim sr As New System.IO.StreamReader(New System.IO.FileStream(sPath, System.IO.FileMode.Open), e2)
-        Dim s, s1, sess, snd
+        Dim sr As New System.IO.StreamReader(New System.IO.FileStream(sPath, System.IO.FileMode.Open), fileEncoding)
+        Dim s, s1, switched, colour
 
         With sr
 
@@ -131,17 +131,17 @@ Partial Public Class Form1
 
             ' This pair holds the [keys] value written by WriteSettingsFile; "1" runs
             ' MenuItem18_Click.
-            sess = .ReadLine
-            sess = .ReadLine
-            If sess = "1" Then
+            switched = .ReadLine
+            switched = .ReadLine
+            If switched = "1" Then
                 Call MenuItem18_Click(Me, e)
             End If
 
-            snd = .ReadLine
-            snd = .ReadLine
-            If snd = "black" Then
+            colour = .ReadLine
+            colour = .ReadLine
+            If colour = "black" Then
                 Call MenuItem8_Click(Me, e)
-            ElseIf snd = "white" Then
+            ElseIf colour = "white" Then
                 Call MenuItem9_Click(Me, e)
             End If
             cycle = .ReadLine
@@ -183,7 +183,7 @@ Partial Public Class Form1
 
         Dim sPath As String = String.Empty
 
-        Dim e2 As Encoding = Encoding.Default
+        Dim fileEncoding As Encoding = Encoding.Default
 
         sPath = AppDir() & "settings.ini"
         ' FileMode.Truncate below throws if the file does not exist, so it is created first.
@@ -193,7 +193,7 @@ Partial Public Class Form1
             WriteEmptyFile()
         End If
 
-        Dim sw As New System.IO.StreamWriter(New System.IO.FileStream(sPath, System.IO.FileMode.Truncate), e2)
+        Dim sw As New System.IO.StreamWriter(New System.IO.FileStream(sPath, System.IO.FileMode.Truncate), fileEncoding)
         With sw
             .WriteLine("[image]")
             .WriteLine(fp)
