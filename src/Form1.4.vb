@@ -404,7 +404,7 @@ Partial Public Class Form1
         MenuItem41.Checked = True
         ' fp is set only after ReadFiles returns. If ReadFiles throws, fp, imgchk and the check
         ' marks stay on the previous set.
-        fp = (folder(1))
+        fp = folder(1)
         imgchk = 41
     End Sub
 
@@ -412,7 +412,7 @@ Partial Public Class Form1
         ReadFiles(folder(2))
         UncheckImageMenuItems()
         MenuItem42.Checked = True
-        fp = (folder(2))
+        fp = folder(2)
         imgchk = 42
     End Sub
 
@@ -420,7 +420,7 @@ Partial Public Class Form1
         ReadFiles(folder(3))
         UncheckImageMenuItems()
         MenuItem43.Checked = True
-        fp = (folder(3))
+        fp = folder(3)
         imgchk = 43
     End Sub
 
@@ -428,7 +428,7 @@ Partial Public Class Form1
         ReadFiles(folder(4))
         UncheckImageMenuItems()
         MenuItem44.Checked = True
-        fp = (folder(4))
+        fp = folder(4)
         imgchk = 44
     End Sub
 
@@ -436,7 +436,7 @@ Partial Public Class Form1
         ReadFiles(folder(5))
         UncheckImageMenuItems()
         MenuItem45.Checked = True
-        fp = (folder(5))
+        fp = folder(5)
         imgchk = 45
     End Sub
 
@@ -444,7 +444,7 @@ Partial Public Class Form1
         ReadFiles(folder(6))
         UncheckImageMenuItems()
         MenuItem46.Checked = True
-        fp = (folder(6))
+        fp = folder(6)
         imgchk = 46
     End Sub
 
@@ -452,7 +452,7 @@ Partial Public Class Form1
         ReadFiles(folder(7))
         UncheckImageMenuItems()
         MenuItem47.Checked = True
-        fp = (folder(7))
+        fp = folder(7)
         imgchk = 47
     End Sub
 
@@ -460,7 +460,7 @@ Partial Public Class Form1
         ReadFiles(folder(8))
         UncheckImageMenuItems()
         MenuItem48.Checked = True
-        fp = (folder(8))
+        fp = folder(8)
         imgchk = 48
     End Sub
 
@@ -468,7 +468,7 @@ Partial Public Class Form1
         ReadFiles(folder(9))
         UncheckImageMenuItems()
         MenuItem49.Checked = True
-        fp = (folder(9))
+        fp = folder(9)
         imgchk = 49
     End Sub
 
@@ -476,7 +476,7 @@ Partial Public Class Form1
         ReadFiles(folder(10))
         UncheckImageMenuItems()
         MenuItem50.Checked = True
-        fp = (folder(10))
+        fp = folder(10)
         imgchk = 50
     End Sub
 

@@ -112,7 +112,7 @@ Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As Sys
     Label_p4.Text = ListBox1.SelectedItem
     dir1 = ListBox1.SelectedItem
     ' This path depends on dir1, the theme just selected in ListBox1.
-    Dim folder2() As String = Directory.GetDirectories(CStr(AppDir() + "/png/" & dir1 & "/"))
+    Dim folder2() As String = Directory.GetDirectories(AppDir() + "/png/" & dir1 & "/")
     Dim entry, value As String
     For Each entry In folder2
         value = Mid(entry, InStrRev(entry, "/") + 1)
@@ -130,7 +130,7 @@ Private Sub ListBox2_SelectedIndexChanged(ByVal sender As Object, ByVal e As Sys
     ' A folder without a readable board.png hides the preview instead of failing.
     Try
         PictureBox_P4.Visible = True
-        ReadFile_P4(CStr(tfp))
+        ReadFile_P4(tfp)
     Catch
         PictureBox_P4.Visible = False
     End Try
@@ -168,7 +168,7 @@ Private Sub btnOK_p4_Click(ByVal sender As System.Object, ByVal e As System.Even
     AddMenu()
     ContextMenu = Nothing
     Focus()
-    ReadFiles(CStr(fp))
+    ReadFiles(fp)
     UncheckImageMenuItems()
     ' Recent choices use slots 1 to 10 of folder(), shown in MenuArray(41) to MenuArray(50). fp
     ' takes the first empty slot. When all ten are full, every slot is cleared and fp goes into
@@ -245,23 +245,23 @@ Private Sub MI31()
         If platform = "Windows CE" Then
             ' Each row is 14 pixels below the one before it. For example, place 3 puts the markers
             ' at 50 + 2 * 14 = 78.
-            Label5.Top = Integer.Parse(50 + ((nP - 1) * 14))
+            Label5.Top = 50 + ((nP - 1) * 14)
             Label5.Visible = True
-            Label8.Top = Integer.Parse(50 + ((nP - 1) * 14))
+            Label8.Top = 50 + ((nP - 1) * 14)
             Label8.Visible = True
         Else
             ' Only working areas 800 or 1024 pixels wide get a marker on the desktop. Any other
             ' width shows the table without one.
             Dim workingScreen As Rectangle = Screen.PrimaryScreen.WorkingArea
             If workingScreen.Width = 800 Then
-                Label5.Top = Integer.Parse(48 + ((nP - 1) * 13))
+                Label5.Top = 48 + ((nP - 1) * 13)
                 Label5.Visible = True
-                Label8.Top = Integer.Parse(48 + ((nP - 1) * 13))
+                Label8.Top = 48 + ((nP - 1) * 13)
                 Label8.Visible = True
             ElseIf workingScreen.Width = 1024 Then
-                Label5.Top = Integer.Parse(50 + ((nP - 1) * 16))
+                Label5.Top = 50 + ((nP - 1) * 16)
                 Label5.Visible = True
-                Label8.Top = Integer.Parse(50 + ((nP - 1) * 16))
+                Label8.Top = 50 + ((nP - 1) * 16)
                 Label8.Visible = True
             End If
         End If
