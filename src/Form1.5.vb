@@ -362,7 +362,7 @@ End Sub
 
 #End Region
 
-#Region " MenuStructure and MenuArray "
+#Region " application folder "
 
 ''' <summary>
 ''' This returns the folder of the running module with its trailing separator, so a file name can be
